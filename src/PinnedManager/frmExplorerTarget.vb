@@ -1,0 +1,55 @@
+Imports Resources
+Imports W8MPCL
+
+Namespace PinnedManager
+''' <summary>
+''' Dialog choosing the special folder the explorer shortcut opens; it preselects the shortcut's
+''' current argument.
+''' </summary>
+Public Class frmExplorerTarget
+    Dim m_strReturnSelectedText As String
+    Dim m_intReturnSelectedValue As Integer
+
+    Private Sub frmExplorerTarget_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            Dim objData As New ArrayList
+            objData.Add(GetClassInfoFromClassID.GetClassName("") + "")
+            objData.Add(GetClassInfoFromClassID.GetClassName("") + "")
+            objData.Add(GetClassInfoFromClassID.GetClassName("") + "")
+            ComboBoxSetting.AddDataToComboBox(SystemPathComboBox, objData)
+        Catch ex As Exception
+
+        End Try
+
+        Dim targetPath As String = AppSettings2.Paths.ShortcutFileRootPath + ""
+
+        'SHORTCUT FILE
+        Dim objReadShortcut As Shortcut.ShortcutArguments = Shortcut.GetShortcutSimplyArgs(targetPath)
+        ' With no argument, no match is tried and the list keeps its loaded selection.
+        If objReadShortcut.Argument <> "" Then
+            ComboBoxSetting.MatchComboBoxValueMemberOrDisplayMember(SystemPathComboBox, True, False, objReadShortcut.Argument, "")
+        End If
+
+    End Sub
+
+    Private Sub btnXOK_Click(sender As Object, e As EventArgs) Handles OkButton.Click
+        Try
+            ' If nothing is selected, ToString throws and the catch below shows the message.
+            Dim strCurrentSelectedText As String = SystemPathComboBox.SelectedValue.ToString
+            If AppSettings2.Paths.SetExplorerTarget(strCurrentSelectedText) Then
+                MessageBox.Show("", AppInfo.Current.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+
+        ' Runs after success, failure or exception, so one attempt always closes the dialog.
+        Me.Close()
+    End Sub
+
+    Private Sub btnXCancel_Click(sender As Object, e As EventArgs) Handles DismissButton.Click
+        Me.Close()
+    End Sub
+End Class
+End Namespace
