@@ -1,5 +1,5 @@
 Imports Resources
-Imports W8MPCL
+Imports W7MPCL
 
 Namespace PinnedManager
 ''' <summary>
@@ -21,7 +21,7 @@ Public Class frmExplorerTarget
 
         End Try
 
-        Dim targetPath As String = AppSettings2.Paths.ShortcutFileRootPath + ""
+        Dim targetPath As String = Store.ShortcutFolder + "\Visual Studio 2010.lnk"
 
         'SHORTCUT FILE
         Dim objReadShortcut As Shortcut.ShortcutArguments = Shortcut.GetShortcutSimplyArgs(targetPath)
@@ -36,8 +36,8 @@ Public Class frmExplorerTarget
         Try
             ' If nothing is selected, ToString throws and the catch below shows the message.
             Dim strCurrentSelectedText As String = SystemPathComboBox.SelectedValue.ToString
-            If AppSettings2.Paths.SetExplorerTarget(strCurrentSelectedText) Then
-                MessageBox.Show("", AppInfo.Current.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            If Store.CreateStartupShortcut(strCurrentSelectedText) Then
+                MessageBox.Show("", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
 
         Catch ex As Exception
