@@ -18,7 +18,9 @@ Public Class frmExplorerTarget
             objData.Add(GetClassInfoFromClassID.GetClassName("") + "")
             ComboBoxSetting.AddDataToComboBox(SystemPathComboBox, objData)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            Me.Close()
+            Return
         End Try
 
         Dim targetPath As String = Store.ShortcutFolder + "\Visual Studio 2010.lnk"
