@@ -9,7 +9,7 @@ Public Class MainWindowTests
         Using window As New frmMain
             window.Show()
             Application.DoEvents()
-            Assert.Equal("1.0.0.0", Store.RegistryValue)
+            Assert.Equal("1.0.0.0", Store.Version)
             Assert.Equal({"First", "Second"}, window.ShortcutListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(t) t))
 
             window.ShortcutListView.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "First").Selected = True

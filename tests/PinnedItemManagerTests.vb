@@ -50,7 +50,7 @@ Public Class PinnedItemManagerTests
 
     <Fact>
     Public Sub WritesTheExplorerShortcut()
-        Assert.True(Store.CreateStartupShortcut("::{20D04FE0-3AEA-1069-A2D8-08002B30309D}"))
+        Assert.True(Store.SetExplorerTarget("::{20D04FE0-3AEA-1069-A2D8-08002B30309D}"))
 
         Dim explorer As W7MPCL.Shortcut.ShortcutArguments = W7MPCL.Shortcut.GetShortcutSimplyArgs(Pinned("Visual Studio 2010"))
         Assert.Equal({"%SystemRoot%\explorer.exe", "::{20D04FE0-3AEA-1069-A2D8-08002B30309D}"}, {explorer.Path, explorer.Argument})
@@ -92,8 +92,8 @@ Public Class PinnedItemManagerTests
 
     <Fact>
     Public Sub WritesAndReadsTheVersion()
-        Assert.Equal("", Store.RegistryValue)
-        Store.RegistryValue = "1.2.3.4"
-        Assert.Equal("1.2.3.4", Store.RegistryValue)
+        Assert.Equal("", Store.Version)
+        Store.Version = "1.2.3.4"
+        Assert.Equal("1.2.3.4", Store.Version)
     End Sub
 End Class

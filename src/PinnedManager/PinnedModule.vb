@@ -10,7 +10,7 @@ Module PinnedModule
         Dim _dropHandlerKey As String
 
         Public BackupFolder As String
-        Public UserProfileFolder As String
+        Public StartMenuProgramsFolder As String
 
         Sub New()
             ' Both parts come from splitting Title on "-", e.g. CompanyName "Co" and Title "Pin -
@@ -25,7 +25,7 @@ Module PinnedModule
             ' live folder.
             BackupFolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Internet Explorer\Quick Launch\User Pinned\"
 
-            UserProfileFolder = Environment.ExpandEnvironmentVariables("%APPDATA%") + "\Microsoft\Windows\Start Menu\Programs\"
+            StartMenuProgramsFolder = Environment.ExpandEnvironmentVariables("%APPDATA%") + "\Microsoft\Windows\Start Menu\Programs\"
 
         End Sub
 
@@ -198,7 +198,7 @@ Module PinnedModule
             Return False
         End Function
 
-        Public Function CreateStartupShortcut(ByVal arguments As String) As Boolean
+        Public Function SetExplorerTarget(ByVal arguments As String) As Boolean
             Try
                 Dim shortcutPath As String = ShortcutFolder + "\Visual Studio 2010.lnk"
 
@@ -302,7 +302,7 @@ Module PinnedModule
         ''' Reads and writes the "Version" string under _registryPath in HKCU. It reads as "" when
         ''' the value is missing.
         ''' </summary>
-        Property RegistryValue() As String
+        Property Version() As String
             Get
                 Return W7MPCL.MyClsREG_SZ.GetRegValue(Microsoft.Win32.Registry.CurrentUser, _registryPath, "Version", "")
             End Get

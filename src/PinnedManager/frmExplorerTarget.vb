@@ -38,7 +38,7 @@ Public Class frmExplorerTarget
         Try
             ' If nothing is selected, ToString throws and the catch below shows the message.
             Dim strCurrentSelectedText As String = SystemPathComboBox.SelectedValue.ToString
-            If Store.CreateStartupShortcut(strCurrentSelectedText) Then
+            If Store.SetExplorerTarget(strCurrentSelectedText) Then
                 MessageBox.Show("", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
 

@@ -5,7 +5,7 @@ Namespace PinnedManager
 Public Class frmMain
 
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Store.RegistryValue = My.Application.Info.Version.ToString
+        Store.Version = My.Application.Info.Version.ToString
         ReloadList()
     End Sub
 
