@@ -34,7 +34,7 @@ Public Class frmExplorerTarget
 
     End Sub
 
-    Private Sub btnXOK_Click(sender As Object, e As EventArgs) Handles OkButton.Click
+    Private Sub OkButton_Click(sender As Object, e As EventArgs) Handles OkButton.Click
         Try
             ' If nothing is selected, ToString throws and the catch below shows the message.
             Dim strCurrentSelectedText As String = SystemPathComboBox.SelectedValue.ToString
@@ -50,7 +50,7 @@ Public Class frmExplorerTarget
         Me.Close()
     End Sub
 
-    Private Sub btnXCancel_Click(sender As Object, e As EventArgs) Handles DismissButton.Click
+    Private Sub DismissButton_Click(sender As Object, e As EventArgs) Handles DismissButton.Click
         Me.Close()
     End Sub
 End Class
