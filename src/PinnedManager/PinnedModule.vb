@@ -16,7 +16,7 @@ Module PinnedModule
             ' Both parts come from splitting Title on "-", e.g. CompanyName "Co" and Title "Pin -
             ' Tool" give "Software\Co\Pin\Tool". A Title without "-" throws here, and since Store
             ' is created at module level, the module fails to initialise.
-            _registryPath = "Software" + "\" + Trim(My.Application.Info.CompanyName) + "\" + Trim(My.Application.Info.Title.ToString.Split("-"c)(0)) + "\" + Trim(My.Application.Info.Title.ToString.Split("-"c)(1))
+            _registryPath = "Software\" + Trim(My.Application.Info.CompanyName) + "\" + Trim(My.Application.Info.Title.Split("-"c)(0)) + "\" + Trim(My.Application.Info.Title.Split("-"c)(1))
             ShortcutFolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Internet Explorer\Quick Launch\User Pinned\TaskBar"
 
             _dropHandlerKey = "Software\Classes\lnkfile\shellex\DropHandler\"
@@ -144,12 +144,10 @@ Module PinnedModule
                     End If
                 End If
 
-                Dim tempFile As IO.FileStream
                 Dim tempExePath As String = System.IO.Path.GetTempPath() + name + ".exe"
                 Dim tempLinkPath As String = System.IO.Path.GetTempPath() + name + ".lnk"
 
-                tempFile = IO.File.Create(tempExePath)
-                tempFile.Dispose()
+                IO.File.Create(tempExePath).Dispose()
                 If Not System.IO.File.Exists(tempExePath) Then
                     Return False
                 End If
@@ -254,8 +252,8 @@ Module PinnedModule
                 ' The previous backup is removed first. Failures here are ignored, so stale files
                 ' may be copied over.
                 Try
-                    System.IO.Directory.Delete(folderPath + "\" + "TaskBar", True)
-                    System.IO.File.Delete(folderPath + "\" + "lnkfile.reg")
+                    System.IO.Directory.Delete(folderPath + "\TaskBar", True)
+                    System.IO.File.Delete(folderPath + "\lnkfile.reg")
                 Catch ex As Exception
 
                 End Try
@@ -266,7 +264,7 @@ Module PinnedModule
                 ' which RestoreSettings looks for.
                 If W7MPCL.FileOperate.ShellCopy(ShortcutFolder, folderPath, False, True) = 0 Then
 
-                    Dim regFile As String = folderPath + "\" + "lnkfile.reg"
+                    Dim regFile As String = folderPath + "\lnkfile.reg"
 
                     Return W7MPCL.BackupRestoreRegistryKey.ExportRegKey(regFile, "HKEY_CURRENT_USER\" + _dropHandlerKey, False)
 
@@ -279,14 +277,14 @@ Module PinnedModule
         End Function
 
         Function RestoreSettings(ByVal folderPath As String) As Boolean
-            Dim taskBarBackup As String = folderPath + "\" + "TaskBar"
+            Dim taskBarBackup As String = folderPath + "\TaskBar"
             Try
                 If System.IO.Directory.Exists(taskBarBackup) Then
                     ' Returns True only if the folder copy, the .reg file check and the import all
                     ' succeed. A missing .reg file gives False even though the shortcuts were
                     ' already copied back.
                     If W7MPCL.FileOperate.ShellCopy(taskBarBackup, System.IO.Directory.GetParent(ShortcutFolder).FullName, False, True) = 0 Then
-                        Dim regFile As String = folderPath + "\" + "lnkfile.reg"
+                        Dim regFile As String = folderPath + "\lnkfile.reg"
                         If System.IO.File.Exists(regFile) Then
                             Return W7MPCL.BackupRestoreRegistryKey.ImportRegKey(regFile)
                         End If
