@@ -21,7 +21,7 @@ Friend Module ImageResources
     Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
         Get
             If Object.ReferenceEquals(resourceMan, Nothing) Then
-                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager(cc29b27a8db0d0e31709e841b164c4439.c13869e2ea19a36d07307714af3e9f6fe(13384), GetType(ImageResources).Assembly)
+                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager(StringTable.GetString(13384), GetType(ImageResources).Assembly)
                 resourceMan = temp
             End If
             Return resourceMan
@@ -47,7 +47,7 @@ Friend Module ImageResources
     '''</summary>
     Friend ReadOnly Property ToggleDown24() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject(cc29b27a8db0d0e31709e841b164c4439.c13869e2ea19a36d07307714af3e9f6fe(13431), resourceCulture)
+            Dim obj As Object = ResourceManager.GetObject(StringTable.GetString(13431), resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
@@ -57,7 +57,7 @@ Friend Module ImageResources
     '''</summary>
     Friend ReadOnly Property ToggleUp24() As System.Drawing.Bitmap
         Get
-            Dim obj As Object = ResourceManager.GetObject(cc29b27a8db0d0e31709e841b164c4439.c13869e2ea19a36d07307714af3e9f6fe(13456), resourceCulture)
+            Dim obj As Object = ResourceManager.GetObject(StringTable.GetString(13456), resourceCulture)
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
