@@ -50,7 +50,7 @@ Partial Class frmMain
         Me.ShortcutListView.Groups.Add(TaskBarGroup)
         Me.ShortcutListView.HideSelection = False
         Me.ShortcutListView.MultiSelect = False
-        Me.ShortcutListView.Name = "lvwShortcuts"
+        Me.ShortcutListView.Name = "ShortcutListView"
         Me.ShortcutListView.ShowItemToolTips = True
         Me.ShortcutListView.SmallImageList = Me.IconImageList
         Me.ShortcutListView.TabIndex = 0
@@ -81,7 +81,7 @@ Partial Class frmMain
         Me.PinButton.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.PinButton.ColorTable = DevComponents.DotNetBar.eButtonColor.BlueWithBackground
         Me.PinButton.Location = New System.Drawing.Point(6, 6)
-        Me.PinButton.Name = "btnXPin"
+        Me.PinButton.Name = "PinButton"
         Me.PinButton.Size = New System.Drawing.Size(100, 29)
         Me.PinButton.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.PinButton.TabIndex = 0
@@ -92,7 +92,7 @@ Partial Class frmMain
         Me.UnpinButton.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.UnpinButton.ColorTable = DevComponents.DotNetBar.eButtonColor.BlueWithBackground
         Me.UnpinButton.Location = New System.Drawing.Point(112, 6)
-        Me.UnpinButton.Name = "btnXUnpin"
+        Me.UnpinButton.Name = "UnpinButton"
         Me.UnpinButton.Size = New System.Drawing.Size(100, 29)
         Me.UnpinButton.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.UnpinButton.TabIndex = 1
@@ -103,7 +103,7 @@ Partial Class frmMain
         Me.ExplorerTargetButton.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.ExplorerTargetButton.ColorTable = DevComponents.DotNetBar.eButtonColor.BlueWithBackground
         Me.ExplorerTargetButton.Location = New System.Drawing.Point(218, 6)
-        Me.ExplorerTargetButton.Name = "btnXExplorerTarget"
+        Me.ExplorerTargetButton.Name = "ExplorerTargetButton"
         Me.ExplorerTargetButton.Size = New System.Drawing.Size(100, 29)
         Me.ExplorerTargetButton.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ExplorerTargetButton.TabIndex = 2
@@ -114,7 +114,7 @@ Partial Class frmMain
         Me.ResetButton.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.ResetButton.ColorTable = DevComponents.DotNetBar.eButtonColor.BlueWithBackground
         Me.ResetButton.Location = New System.Drawing.Point(324, 6)
-        Me.ResetButton.Name = "btnXReset"
+        Me.ResetButton.Name = "ResetButton"
         Me.ResetButton.Size = New System.Drawing.Size(100, 29)
         Me.ResetButton.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ResetButton.TabIndex = 3
@@ -125,7 +125,7 @@ Partial Class frmMain
         Me.BackupButton.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.BackupButton.ColorTable = DevComponents.DotNetBar.eButtonColor.BlueWithBackground
         Me.BackupButton.Location = New System.Drawing.Point(430, 6)
-        Me.BackupButton.Name = "btnXBackup"
+        Me.BackupButton.Name = "BackupButton"
         Me.BackupButton.Size = New System.Drawing.Size(100, 29)
         Me.BackupButton.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.BackupButton.TabIndex = 4
@@ -136,7 +136,7 @@ Partial Class frmMain
         Me.RestoreButton.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.RestoreButton.ColorTable = DevComponents.DotNetBar.eButtonColor.BlueWithBackground
         Me.RestoreButton.Location = New System.Drawing.Point(536, 6)
-        Me.RestoreButton.Name = "btnXRestore"
+        Me.RestoreButton.Name = "RestoreButton"
         Me.RestoreButton.Size = New System.Drawing.Size(100, 29)
         Me.RestoreButton.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.RestoreButton.TabIndex = 5
@@ -152,7 +152,7 @@ Partial Class frmMain
         Me.ButtonPanel.Controls.Add(Me.BackupButton)
         Me.ButtonPanel.Controls.Add(Me.RestoreButton)
         Me.ButtonPanel.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.ButtonPanel.Name = "Panel1"
+        Me.ButtonPanel.Name = "ButtonPanel"
         Me.ButtonPanel.Size = New System.Drawing.Size(644, 41)
         Me.ButtonPanel.TabIndex = 1
         '
